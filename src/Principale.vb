@@ -101,7 +101,7 @@ Public Class Principale
     End Function
 
     Public Function ReadTextTo(ByVal DecimalPos As Integer, ByVal Taille As Integer) As String
-        Dim Arr(Taille) As Char
+        Dim Arr(Taille - 1) As Char
         Dim strTxt As String
 
         Stream = New System.IO.FileStream(FileName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
