@@ -405,7 +405,7 @@ Public Class Principale
         Dim TexteCrypte As String = ""
         Dim i As Integer
 
-        Dim RegexAutorize As String = "\[<|>|m|f|\${1}\]"
+        Dim RegexAutorize As String = "\[(<|>|m|f|\$)\]"
         Dim CaractereRegex As String
         For i = 0 To Len(Texte) - 1
 
