@@ -752,11 +752,11 @@ Public Class Principale
         Dim NewBox As String
         Dim NouvelleBoxReussie As Boolean
 
-        ' The existing table is always copied to a new location, and the new boxes are appended
-        ' after it.
+        ' The existing table, as the ROM holds it now, is always copied to a new location, and the
+        ' new boxes are appended after it.
         Repointage("de la nouvelle table")
         NouvelleBoxReussie = True
-        NewTableTempo = Table
+        NewTableTempo = ReadHexTo(Convert.ToInt64(TableOffset, 16), Len(Table) / 2)
         If Len(OffsetRepoint) > 0 Then
             NouvelleTableOffset = OffsetRepoint
 
