@@ -6,7 +6,7 @@ Imports System.Threading
 ''' <summary>
 ''' Test bench: a made-up ROM file, the main window shown on a thread of its own, and a timer that
 ''' answers the modal dialogs as a user would. Repoint, Caracteres and the open-file dialog take the
-''' next answer given to Repondre (Nothing closes the dialog without a pick); message boxes and
+''' next answer in Reponses (Nothing closes the dialog without a pick); message boxes and
 ''' About are noted in Messages and closed.
 ''' </summary>
 Public Class Banc
