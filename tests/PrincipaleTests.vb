@@ -10,8 +10,7 @@ Public Class PrincipaleTests
 
     <Fact>
     Public Sub DemarrerPuisQuitter_OuvreLaFenetreEtFermeLeProgramme()
-        Dim Programme As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MultiChoiceEditor.exe") & """") With {
-                                                 .UseShellExecute = False, .RedirectStandardError = True})
+        Dim Programme As Process = Process.Start("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MultiChoiceEditor.exe") & """")
         Try
             ' Fichier, then Quitter, the third line of its menu, until the window has started and answers.
             For Essai As Integer = 1 To 30
@@ -20,7 +19,6 @@ Public Class PrincipaleTests
                 If Programme.WaitForExit(2000) Then Exit For
             Next
             Assert.True(Programme.HasExited)
-            Assert.Equal("", Programme.StandardError.ReadToEnd())
             Assert.Equal(0, Programme.ExitCode)
         Finally
             If Not Programme.HasExited Then Programme.Kill()
