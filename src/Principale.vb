@@ -527,8 +527,8 @@ Public Class Principale
         OffsetTextes.SelectedIndex = ListeChoix.SelectedIndex
         ModifTexte.Text = ListeChoix.SelectedItem
         ModifOffsetTexte.Text = OffsetTextes.SelectedItem
-        ' Records the baseline length that ModifTextBouton_Click compares against.
-        LenTexte = Len(ModifTexte.Text)
+        ' Records the baseline length that ModifTextBouton_Click compares against, each token as one byte.
+        LenTexte = Len(Regex.Replace(ModifTexte.Text, "\[(<|>|m|f|\$)\]", "A"))
         If ListeChoix.SelectedIndex >= 0 Then
             ModifTexte.Enabled = True
             ModifOffsetTexte.Enabled = True
@@ -544,7 +544,7 @@ Public Class Principale
         ListeChoix.SelectedIndex = OffsetTextes.SelectedIndex
         ModifTexte.Text = ListeChoix.SelectedItem
         ModifOffsetTexte.Text = OffsetTextes.SelectedItem
-        LenTexte = Len(ModifTexte.Text)
+        LenTexte = Len(Regex.Replace(ModifTexte.Text, "\[(<|>|m|f|\$)\]", "A"))
         If ListeChoix.SelectedIndex >= 0 Then
             ModifTexte.Enabled = True
             ModifOffsetTexte.Enabled = True
@@ -700,14 +700,14 @@ Public Class Principale
     End Sub
 
     ''' <summary>
-    ''' LenTexte is the length of the text as shown when the choice was picked. Each "[x]" token in
-    ''' the new text counts as one character before the comparison, so "[m]ok" counts as 3. Text
+    ''' LenTexte is the length of the text when the choice was picked. Each "[x]" token, in it and in
+    ''' the new text, counts as one character, as it takes one byte, so "[m]ok" counts as 3. Text
     ''' longer than that baseline gets a new location; shorter or equal text is written over the old
     ''' bytes.
     ''' </summary>
     Private Sub ModifTextBouton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ModifTextBouton.Click
 
-        'Taille de toutes les régions "[.{1}]" (tailles identiques à la longueur du texte affiché sur le formulaire)
+        'Taille de toutes les régions "[<]", "[>]", "[m]", "[f]", "[$]" (tailles identiques à la longueur du texte affiché sur le formulaire)
         'Si la taille du texte que l'on veut modif est supérieure à la taille du texte original, ça plante le jeu.
         Dim SelectedBox As Integer = ListeChoix.SelectedIndex
         ' Choice entries are 8 bytes each, so choice n sits at the list offset plus n * 8.
@@ -718,7 +718,7 @@ Public Class Principale
         WriteHexTo(PointeurDoitEtreModif, StrToByte(ConvertOffsetToStr(NewOffsetText, False)))
         Dim TexteVerif As String = ModifTexte.Text
 
-        Dim TexteVerifPattern As String = "\[.{1}\]"
+        Dim TexteVerifPattern As String = "\[(<|>|m|f|\$)\]"
         TexteVerif = Regex.Replace(TexteVerif, TexteVerifPattern, "A")
 
         If Len(TexteVerif) > LenTexte Then

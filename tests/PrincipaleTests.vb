@@ -113,7 +113,16 @@ Public Class PrincipaleTests
                         Assert.Equal("1130100800000000", B.Lire(&H101000, 8))
                         Assert.Equal("C9E9D5DDE7FF", B.Lire(&H103011, 6))
                         Assert.Equal("C9E9DDFF", B.Lire(&H102000, 4))
-                        Assert.Equal(Enumerable.Repeat("Les données du choix sélectionné ont été correctement modifiées.", 2), B.Messages)
+                        ' A token takes one byte in the text picked as in the new one: "[m]Ok" is longer than "[m]".
+                        F.ListeChoix.SelectedIndex = 1
+                        F.ModifTexte.Text = "[m]"
+                        F.ModifTextBouton.PerformClick()
+                        F.ListeChoix.SelectedIndex = 1
+                        F.ModifTexte.Text = "[m]Ok"
+                        B.Repondre("103020")
+                        F.ModifTextBouton.PerformClick()
+                        Assert.Equal("B5C9DFFF", B.Lire(&H103020, 4))
+                        Assert.Equal(Enumerable.Repeat("Les données du choix sélectionné ont été correctement modifiées.", 4), B.Messages)
                     End Sub)
     End Sub
 
@@ -127,6 +136,13 @@ Public Class PrincipaleTests
                         F.ModifTextBouton.PerformClick()
                         Assert.Equal("00DAE300FF", B.Lire(&H103000, 5))
                         Assert.Single(B.Messages, Function(m) m.StartsWith("Attention, certains caractères utilisés ne sont pas pris en compte"))
+                        ' "[o]" is no token: it takes 3 bytes, so "[o]N" is longer than "Non" and "Bas" after it stays.
+                        F.ListeChoix.SelectedIndex = 1
+                        F.ModifTexte.Text = "[o]N"
+                        B.Repondre("103010")
+                        F.ModifTextBouton.PerformClick()
+                        Assert.Equal("00E300C8FF", B.Lire(&H103010, 5))
+                        Assert.Equal("BCD5E7FF", B.Lire(&H102008, 4))
                     End Sub)
     End Sub
 
