@@ -200,7 +200,7 @@ Public Class Principale
 
         Next
 
-        If Len(TexteOriginal) > 6 Then
+        If Len(TexteCorrige) > 6 Then
             TexteCorrige = TexteCorrige.Substring(0, 6)
         End If
 

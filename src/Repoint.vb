@@ -26,7 +26,7 @@ Public Class Repoint
             End If
         Next
 
-        If Len(Value) > 6 Then
+        If Len(ValidOffset) > 6 Then
             ValidOffset = ValidOffset.Substring(0, 6)
         End If
 

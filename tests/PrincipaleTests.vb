@@ -87,6 +87,9 @@ Public Class PrincipaleTests
                         Assert.Equal(Rouge, F.ModifTexte.BackColor)
                         Assert.False(F.ModifTextBouton.Enabled)
                         F.ModifTexte.Text = "Oui"
+                        F.ModifOffsetTexte.SelectAll()
+                        F.ModifOffsetTexte.Paste("10g20g0")
+                        Assert.Equal("10200", F.ModifOffsetTexte.Text)
                         F.ModifOffsetTexte.Text = ""
                         Assert.Equal(Rouge, F.ModifOffsetTexte.BackColor)
                         Assert.False(F.ModifTextBouton.Enabled)
@@ -235,6 +238,9 @@ Public Class PrincipaleTests
                         R.TextboxOffset.SelectAll()
                         R.TextboxOffset.Paste("1234567")
                         Assert.Equal("123456", R.TextboxOffset.Text)
+                        R.TextboxOffset.SelectAll()
+                        R.TextboxOffset.Paste("12g34g5")
+                        Assert.Equal("12345", R.TextboxOffset.Text)
                         R.TextboxOffset.Text = ""
                         R.Valider.PerformClick()
                         Assert.Equal(Rouge, R.TextboxOffset.BackColor)
