@@ -366,7 +366,8 @@ Public Class Principale
 
     ''' <summary>
     ''' The decoded character is appended at the top of the next pass, so the FF terminator is never
-    ''' added. Bytes missing from TableHex decode as the character paired with "00".
+    ''' added. Bytes missing from TableHex decode as the character paired with "00". The end of the
+    ''' file ends the text as FF does.
     ''' </summary>
     Public Function DecryptageTexte(ByVal OffsetTexte As String) As String
         Dim TexteDecrypte As String = ""
@@ -377,7 +378,7 @@ Public Class Principale
         While encours
             TexteDecrypte = TexteDecrypte + ValOctet
             ValOctet = ReadHexTo(Convert.ToInt64(OffsetTexte, 16) + i, 1)
-            If ValOctet = "FF" Then
+            If ValOctet = "FF" Or ValOctet = "" Then
                 encours = False
             ElseIf Array.IndexOf(TableHex, ValOctet) = "-1" Then
                 ValOctet = "00"

@@ -176,7 +176,12 @@ Public Class PrincipaleTests
                         Assert.Equal("00001C0801000000", B.Lire(&H100000, 8))
                         Assert.Equal("0820100800000000", B.Lire(&H1C0010, 8))
                         Assert.Equal({"Oui"}, Lignes(F.ListeChoix))
-                        Assert.Equal(Enumerable.Repeat("Le nombre de choix a correctement été modifié.", 2), B.Messages)
+                        ' A new choice at the end of the file reads as an empty text.
+                        F.NbChoixFORM.Value = 2
+                        B.Repondre("1C0000", "200000")
+                        F.ModifNbChoix.PerformClick()
+                        Assert.Equal({"Oui", ""}, Lignes(F.ListeChoix))
+                        Assert.Equal(Enumerable.Repeat("Le nombre de choix a correctement été modifié.", 3), B.Messages)
                     End Sub)
     End Sub
 
