@@ -41,6 +41,11 @@ Public Class Principale
                                     "4", "5", "6", "7", "8", "9", "!", "?", _
                                     ".", "-", "[<]", "[>]", "[m]", "[f]", "[$]", ",", _
                                     "/", " ", "é", "à"}
+    ''' <summary>
+    ''' The five "[x]" tokens of TableNormale. Encoding and the length check of ModifTextBouton_Click
+    ''' both use it, so a token counts as the one byte that it is written as.
+    ''' </summary>
+    Const RegexJetons As String = "\[(<|>|m|f|\$)\]"
 
     ''' <summary>
     ''' When a ROM is already loaded and the dialog is cancelled, the previous file name is kept and
@@ -406,7 +411,7 @@ Public Class Principale
         Dim TexteCrypte As String = ""
         Dim i As Integer
 
-        Dim RegexAutorize As String = "\[(<|>|m|f|\$)\]"
+        Dim RegexAutorize As String = RegexJetons
         Dim CaractereRegex As String
         For i = 0 To Len(Texte) - 1
 
@@ -529,7 +534,7 @@ Public Class Principale
         ModifTexte.Text = ListeChoix.SelectedItem
         ModifOffsetTexte.Text = OffsetTextes.SelectedItem
         ' Records the baseline length that ModifTextBouton_Click compares against, each token as one byte.
-        LenTexte = Len(Regex.Replace(ModifTexte.Text, "\[(<|>|m|f|\$)\]", "A"))
+        LenTexte = Len(Regex.Replace(ModifTexte.Text, RegexJetons, "A"))
         If ListeChoix.SelectedIndex >= 0 Then
             ModifTexte.Enabled = True
             ModifOffsetTexte.Enabled = True
@@ -545,7 +550,7 @@ Public Class Principale
         ListeChoix.SelectedIndex = OffsetTextes.SelectedIndex
         ModifTexte.Text = ListeChoix.SelectedItem
         ModifOffsetTexte.Text = OffsetTextes.SelectedItem
-        LenTexte = Len(Regex.Replace(ModifTexte.Text, "\[(<|>|m|f|\$)\]", "A"))
+        LenTexte = Len(Regex.Replace(ModifTexte.Text, RegexJetons, "A"))
         If ListeChoix.SelectedIndex >= 0 Then
             ModifTexte.Enabled = True
             ModifOffsetTexte.Enabled = True
@@ -719,7 +724,7 @@ Public Class Principale
         WriteHexTo(PointeurDoitEtreModif, StrToByte(ConvertOffsetToStr(NewOffsetText, False)))
         Dim TexteVerif As String = ModifTexte.Text
 
-        Dim TexteVerifPattern As String = "\[(<|>|m|f|\$)\]"
+        Dim TexteVerifPattern As String = RegexJetons
         TexteVerif = Regex.Replace(TexteVerif, TexteVerifPattern, "A")
 
         If Len(TexteVerif) > LenTexte Then
