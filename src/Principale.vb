@@ -224,8 +224,9 @@ Public Class Principale
     ''' "1F" gives 15 + 1 * 16 = 31. A character that is not hex makes the result 0 and ends the
     ''' loop.
     ''' </summary>
-    Public Function ConvertHexToDec(ByVal chaine_hexa)
-        Dim valeur, A, nb As String
+    Public Function ConvertHexToDec(ByVal chaine_hexa As String) As Integer
+        Dim valeur, A As String
+        Dim nb As Integer
         Dim exp As Integer
         Dim temp_total As Integer
         temp_total = 0
@@ -234,9 +235,7 @@ Public Class Principale
             A = Mid(chaine_hexa, exp, 1)
             nb = InStr(valeur, UCase(A)) - 1
             If nb >= 0 Then
-                Dim temp As Integer
-                temp = nb * 16 ^ (Len(chaine_hexa) - exp)
-                temp_total = temp_total + temp
+                temp_total = temp_total + nb * 16 ^ (Len(chaine_hexa) - exp)
             Else
                 temp_total = 0
                 exp = 0
@@ -385,7 +384,7 @@ Public Class Principale
             ValOctet = ReadHexTo(Convert.ToInt64(OffsetTexte, 16) + i, 1)
             If ValOctet = "FF" Or ValOctet = "" Then
                 encours = False
-            ElseIf Array.IndexOf(TableHex, ValOctet) = "-1" Then
+            ElseIf Array.IndexOf(TableHex, ValOctet) = -1 Then
                 ValOctet = "00"
                 ValOctet = TableNormale(Array.IndexOf(TableHex, ValOctet))
             Else
@@ -425,7 +424,7 @@ Public Class Principale
                     CaractereValide = False
                     CaractereSuppr = " "
                 End If
-            ElseIf Array.IndexOf(TableNormale, CaractereSuppr) = "-1" Then
+            ElseIf Array.IndexOf(TableNormale, CaractereSuppr) = -1 Then
                 CaractereValide = False
                 CaractereSuppr = " "
             End If
@@ -610,7 +609,7 @@ Public Class Principale
             ' The current choice list, as read for the current count, is copied first. Only the
             ' 4-byte pointer of the box entry is then rewritten, so the count byte is kept.
             WriteHexTo(Convert.ToInt64(OffsetBox, 16), StrToByte(TablePointeursTextes))
-            Dim OffsetBoxInTable As String = Convert.ToInt64(TableOffset, 16) + NumBox.Value * 8
+            Dim OffsetBoxInTable As Integer = Convert.ToInt64(TableOffset, 16) + NumBox.Value * 8
             Dim NewOffsetBox As String = ConvertOffsetToStr(OffsetBox, True)
             WriteHexTo(OffsetBoxInTable, StrToByte(NewOffsetBox))
             NumBox_ValueChanged(Nothing, Nothing)
@@ -630,7 +629,7 @@ Public Class Principale
     Private Sub ModifNbChoix_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ModifNbChoix.Click
         Dim NewChoix As Integer
         Dim NewChoixTables() As String
-        Dim OffsetBoxInTable As String
+        Dim OffsetBoxInTable As Integer
         Dim NewOffsetBox As String
         Dim i As Integer
         Dim ReussieChoix As Boolean
