@@ -410,14 +410,13 @@ Public Class Principale
         Dim TexteCrypte As String = ""
         Dim i As Integer
 
-        Dim RegexAutorize As String = RegexJetons
         Dim CaractereRegex As String
         For i = 0 To Len(Texte) - 1
 
             CaractereSuppr = Texte.Substring(i, 1)
             If CaractereSuppr = "[" And i + 3 <= Len(Texte) Then
                 CaractereRegex = Texte.Substring(i, 3)
-                If Regex.IsMatch(CaractereRegex, RegexAutorize) Then
+                If Regex.IsMatch(CaractereRegex, RegexJetons) Then
                     CaractereSuppr = CaractereRegex
                     i = i + 2
                 Else
@@ -723,8 +722,7 @@ Public Class Principale
         WriteHexTo(PointeurDoitEtreModif, StrToByte(ConvertOffsetToStr(NewOffsetText, False)))
         Dim TexteVerif As String = ModifTexte.Text
 
-        Dim TexteVerifPattern As String = RegexJetons
-        TexteVerif = Regex.Replace(TexteVerif, TexteVerifPattern, "A")
+        TexteVerif = Regex.Replace(TexteVerif, RegexJetons, "A")
 
         If Len(TexteVerif) > LenTexte Then
             Repointage("du texte", False)
