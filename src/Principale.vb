@@ -404,7 +404,7 @@ Public Class Principale
     ''' always ends with FF, so "ab" gives 3 bytes.
     ''' </summary>
     Public Function EncryptageTexte(ByVal Texte As String) As String
-        Dim CaractereSuppr As String
+        Dim Caractere As String
         Dim CaractereValide As Boolean = True
         Dim CodeHex As String
         Dim TexteCrypte As String = ""
@@ -413,22 +413,22 @@ Public Class Principale
         Dim CaractereRegex As String
         For i = 0 To Len(Texte) - 1
 
-            CaractereSuppr = Texte.Substring(i, 1)
-            If CaractereSuppr = "[" And i + 3 <= Len(Texte) Then
+            Caractere = Texte.Substring(i, 1)
+            If Caractere = "[" And i + 3 <= Len(Texte) Then
                 CaractereRegex = Texte.Substring(i, 3)
                 If Regex.IsMatch(CaractereRegex, RegexJetons) Then
-                    CaractereSuppr = CaractereRegex
+                    Caractere = CaractereRegex
                     i = i + 2
                 Else
                     CaractereValide = False
-                    CaractereSuppr = " "
+                    Caractere = " "
                 End If
-            ElseIf Array.IndexOf(TableNormale, CaractereSuppr) = -1 Then
+            ElseIf Array.IndexOf(TableNormale, Caractere) = -1 Then
                 CaractereValide = False
-                CaractereSuppr = " "
+                Caractere = " "
             End If
 
-            CodeHex = TableHex(Array.IndexOf(TableNormale, CaractereSuppr))
+            CodeHex = TableHex(Array.IndexOf(TableNormale, Caractere))
             TexteCrypte = TexteCrypte & CodeHex
         Next
         TexteCrypte = TexteCrypte & "FF"
@@ -560,7 +560,7 @@ Public Class Principale
         End If
     End Sub
 
-    Private Sub OffsetForm_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OffsetBoxTXT.TextChanged
+    Private Sub OffsetBoxTXT_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OffsetBoxTXT.TextChanged
         ValidOffset(sender)
     End Sub
 
@@ -713,9 +713,9 @@ Public Class Principale
 
         'Taille de toutes les régions "[<]", "[>]", "[m]", "[f]", "[$]" (tailles identiques à la longueur du texte affiché sur le formulaire)
         'Si la taille du texte que l'on veut modif est supérieure à la taille du texte original, ça plante le jeu.
-        Dim SelectedBox As Integer = ListeChoix.SelectedIndex
+        Dim SelectedChoix As Integer = ListeChoix.SelectedIndex
         ' Choice entries are 8 bytes each, so choice n sits at the list offset plus n * 8.
-        Dim PointeurDoitEtreModif As Integer = Convert.ToInt64(OffsetBox, 16) + (SelectedBox * 8)
+        Dim PointeurDoitEtreModif As Integer = Convert.ToInt64(OffsetBox, 16) + (SelectedChoix * 8)
         Dim NewOffsetText As String = ModifOffsetTexte.Text
         ' Only 3 bytes are written, so the 08 byte and the zero bytes of the choice entry stay as
         ' they are. The offset typed by the user is stored before the text is written.

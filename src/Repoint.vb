@@ -43,14 +43,14 @@ Public Class Repoint
     End Function
 
     Private Sub Valider_Click(sender As Object, e As System.EventArgs) Handles Valider.Click
-        Dim Out As String
+        Dim DernierChiffre As String
 
         If Len(TextboxOffset.Text) > 0 Then
             If NeedAlignement = True Then
                 ' Only the last digit is checked. 0, 4, 8 and C make the value a multiple of four,
                 ' so "1A4" passes.
-                Out = TextboxOffset.Text.Substring(TextboxOffset.Text.Length - 1, 1)
-                If Out = "0" Or Out = "4" Or Out = "8" Or Out = "C" Then
+                DernierChiffre = TextboxOffset.Text.Substring(TextboxOffset.Text.Length - 1, 1)
+                If DernierChiffre = "0" Or DernierChiffre = "4" Or DernierChiffre = "8" Or DernierChiffre = "C" Then
                     OffsetRepoint = TextboxOffset.Text
                     Me.Close()
                 Else
@@ -71,7 +71,7 @@ Public Class Repoint
         ValidOffset(CType(sender, TextBox))
     End Sub
 
-    Private Sub TextboxOffset_KeyPress(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TextboxOffset.KeyUp
+    Private Sub TextboxOffset_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TextboxOffset.KeyUp
         e.Handled = True
         If e.KeyCode = Keys.Enter Then
             Valider_Click(Nothing, Nothing)
