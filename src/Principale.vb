@@ -42,10 +42,17 @@ Public Class Principale
                                     ".", "-", "[<]", "[>]", "[m]", "[f]", "[$]", ",", _
                                     "/", " ", "é", "à"}
     ''' <summary>
-    ''' The five "[x]" tokens of TableNormale. Encoding and the length check of ModifTextBouton_Click
-    ''' both use it, so a token counts as the one byte that it is written as.
+    ''' The five "[x]" tokens of TableNormale. Encoding and LongueurEnOctets both use it, so a token
+    ''' counts as the one byte that it is written as.
     ''' </summary>
     Const RegexJetons As String = "\[(<|>|m|f|\$)\]"
+
+    ''' <summary>
+    ''' The number of bytes that EncryptageTexte writes for Texte before FF: "[m]ok" gives 3.
+    ''' </summary>
+    Public Function LongueurEnOctets(ByVal Texte As String) As Integer
+        Return Len(Regex.Replace(Texte, RegexJetons, "A"))
+    End Function
 
     ''' <summary>
     ''' When a ROM is already loaded and the dialog is cancelled, the previous file name is kept and
@@ -531,8 +538,8 @@ Public Class Principale
         OffsetTextes.SelectedIndex = ListeChoix.SelectedIndex
         ModifTexte.Text = ListeChoix.SelectedItem
         ModifOffsetTexte.Text = OffsetTextes.SelectedItem
-        ' Records the baseline length that ModifTextBouton_Click compares against, each token as one byte.
-        LenTexte = Len(Regex.Replace(ModifTexte.Text, RegexJetons, "A"))
+        ' Records the baseline length that ModifTextBouton_Click compares against.
+        LenTexte = LongueurEnOctets(ModifTexte.Text)
         If ListeChoix.SelectedIndex >= 0 Then
             ModifTexte.Enabled = True
             ModifOffsetTexte.Enabled = True
@@ -548,7 +555,7 @@ Public Class Principale
         ListeChoix.SelectedIndex = OffsetTextes.SelectedIndex
         ModifTexte.Text = ListeChoix.SelectedItem
         ModifOffsetTexte.Text = OffsetTextes.SelectedItem
-        LenTexte = Len(Regex.Replace(ModifTexte.Text, RegexJetons, "A"))
+        LenTexte = LongueurEnOctets(ModifTexte.Text)
         If ListeChoix.SelectedIndex >= 0 Then
             ModifTexte.Enabled = True
             ModifOffsetTexte.Enabled = True
@@ -720,11 +727,8 @@ Public Class Principale
         ' Only 3 bytes are written, so the 08 byte and the zero bytes of the choice entry stay as
         ' they are. The offset typed by the user is stored before the text is written.
         WriteHexTo(PointeurDoitEtreModif, StrToByte(ConvertOffsetToStr(NewOffsetText, False)))
-        Dim TexteVerif As String = ModifTexte.Text
 
-        TexteVerif = Regex.Replace(TexteVerif, RegexJetons, "A")
-
-        If Len(TexteVerif) > LenTexte Then
+        If LongueurEnOctets(ModifTexte.Text) > LenTexte Then
             Repointage("du texte", False)
             If Len(OffsetRepoint) > 0 Then
                 NewOffsetText = OffsetRepoint
